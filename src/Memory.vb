@@ -18,7 +18,7 @@ Public Class Memory
             Dim proc As Process = Process.GetCurrentProcess()
             ' Both bounds get the same size, and the Boolean result is dropped, so a refused trim
             ' goes unnoticed.
-            SetProcessWorkingSetSize(proc.Handle, forcemen, forcemen)
+            SetProcessWorkingSetSize(proc.Handle, forcemen * 1024, forcemen * 1024)
         Catch ex As Exception
         End Try
     End Sub
