@@ -1,24 +1,24 @@
 Imports System.Runtime.InteropServices
 Public Class Memory
-    Dim forcemen As Integer
+    Dim workingSetKb As Integer
     <DllImport("kernel32.dll", CharSet:=CharSet.Auto, SetLastError:=True)> _
  Private Shared Function SetProcessWorkingSetSize(ByVal procHandle As IntPtr, ByVal min As Int32, ByVal max As Int32) As Boolean
     End Function
     Public Sub New()
         ' Converts implicitly to Integer 1024.
-        forcemen = "1024"
+        workingSetKb = "1024"
     End Sub
     Sub Defrag(ByVal Max As Boolean)
         If Max = True Then
-            forcemen = "2048"
+            workingSetKb = "2048"
         Else
-            forcemen = "1024"
+            workingSetKb = "1024"
         End If
         Try
             Dim proc As Process = Process.GetCurrentProcess()
             ' Both bounds get the same size, and the Boolean result is dropped, so a refused trim
             ' goes unnoticed.
-            SetProcessWorkingSetSize(proc.Handle, forcemen * 1024, forcemen * 1024)
+            SetProcessWorkingSetSize(proc.Handle, workingSetKb * 1024, workingSetKb * 1024)
         Catch ex As Exception
         End Try
     End Sub
