@@ -5,14 +5,13 @@ Public Class Memory
  Private Shared Function SetProcessWorkingSetSize(ByVal procHandle As IntPtr, ByVal min As Int32, ByVal max As Int32) As Boolean
     End Function
     Public Sub New()
-        ' Converts implicitly to Integer 1024.
-        workingSetKb = "1024"
+        workingSetKb = 1024
     End Sub
     Sub Defrag(ByVal Max As Boolean)
         If Max = True Then
-            workingSetKb = "2048"
+            workingSetKb = 2048
         Else
-            workingSetKb = "1024"
+            workingSetKb = 1024
         End If
         Try
             Dim proc As Process = Process.GetCurrentProcess()
