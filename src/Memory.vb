@@ -14,10 +14,9 @@ Public Class Memory
             workingSetKb = 1024
         End If
         Try
-            Dim proc As Process = Process.GetCurrentProcess()
             ' Both bounds get the same size, and the Boolean result is dropped, so a refused trim
             ' goes unnoticed.
-            SetProcessWorkingSetSize(proc.Handle, workingSetKb * 1024, workingSetKb * 1024)
+            SetProcessWorkingSetSize(Process.GetCurrentProcess().Handle, workingSetKb * 1024, workingSetKb * 1024)
         Catch ex As Exception
         End Try
     End Sub
